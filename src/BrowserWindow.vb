@@ -263,7 +263,7 @@ Public Class BrowserWindow
                 Case 4 : displaySizeUnit = "TB"
             End Select
 
-            displaySize = String.Format("{0:G3} {1}", displaySizeTmp, displaySizeUnit)
+            displaySize = String.Format("{0} {1}", Math.Round(displaySizeTmp, Math.Max(0, 2 - CInt(Math.Floor(Math.Log10(displaySizeTmp))))), displaySizeUnit)
         End If
 
         Return displaySize
