@@ -78,19 +78,16 @@ Public Class BrowserWindowTests
     <Fact>
     Public Sub ClearDeletesTheFolderFilesOnlyWhenConfirmed()
         Dim Folder As DirectoryInfo = NewSampleLogFolder()
-        Dim Question As String = Nothing
+        Dim Captions As New List(Of String)
         Using Browser As BrowserWindow = OpenBrowser(Folder)
-            AnswerDialogs(Sub(Dialog) Dialog.DialogResult = DialogResult.No)
+            AnswerDialogs(Answer(DialogResult.No, Captions))
             Browser.ClearToolStripMenuItem.PerformClick()
             Assert.Equal(7, Folder.GetFiles().Length)
             Assert.Equal(3, Browser.ConversationList.Items.Count)
 
-            AnswerDialogs(Sub(Dialog)
-                              Question = Dialog.Text
-                              Dialog.DialogResult = DialogResult.Yes
-                          End Sub)
+            AnswerDialogs(Answer(DialogResult.Yes, Captions))
             Browser.ClearToolStripMenuItem.PerformClick()
-            Assert.Equal("Confirm Clear Request", Question)
+            Assert.Equal({"Confirm Clear Request", "Confirm Clear Request"}, Captions)
             Assert.Empty(Folder.GetFiles())
             Assert.Equal(0, Browser.ConversationList.Items.Count)
         End Using

@@ -33,26 +33,22 @@ Public Class SearchTests
 
     <Fact>
     Public Sub CaseSensitivityDecidesWhatIsFound()
-        Dim Message As String = Nothing
+        Dim Captions As New List(Of String)
         Using Browser As BrowserWindow = OpenBrowser(NewSampleLogFolder())
             AnswerDialogs(EnterPattern("LUNCH"))
             Browser.FindToolStripMenuItem.PerformClick()
             Assert.Equal("20", SelectedId(Browser))
 
-            AnswerDialogs(EnterPattern("LUNCH", CaseSensitive:=True), _
-                          Sub(Dialog)
-                              Message = Dialog.Text
-                              Dialog.DialogResult = DialogResult.OK
-                          End Sub)
+            AnswerDialogs(EnterPattern("LUNCH", CaseSensitive:=True), Answer(DialogResult.OK, Captions))
             Browser.FindToolStripMenuItem.PerformClick()
-            Assert.Equal("Not Found", Message)
+            Assert.Equal({"Not Found"}, Captions)
             Assert.Equal("20", SelectedId(Browser))
         End Using
     End Sub
 
     <Fact>
     Public Sub PlainTextPatternsMatchRegexCharactersLiterally()
-        Dim Message As String = Nothing
+        Dim Captions As New List(Of String)
         Using Browser As BrowserWindow = OpenBrowser(NewSampleLogFolder())
             AnswerDialogs(EnterPattern("a.c"))
             Browser.FindNextToolStripMenuItem.PerformClick()
@@ -62,13 +58,9 @@ Public Class SearchTests
             Browser.FindToolStripMenuItem.PerformClick()
             Assert.Equal("20", SelectedId(Browser))
 
-            AnswerDialogs(EnterPattern("a(c", UseRegularExpressionSyntax:=True), _
-                          Sub(Dialog)
-                              Message = Dialog.Text
-                              Dialog.DialogResult = DialogResult.OK
-                          End Sub)
+            AnswerDialogs(EnterPattern("a(c", UseRegularExpressionSyntax:=True), Answer(DialogResult.OK, Captions))
             Browser.FindToolStripMenuItem.PerformClick()
-            Assert.Equal("Invalid Pattern", Message)
+            Assert.Equal({"Invalid Pattern"}, Captions)
             Assert.Equal("20", SelectedId(Browser))
         End Using
     End Sub

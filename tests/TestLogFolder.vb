@@ -68,4 +68,14 @@ Public Module TestLogFolder
         DialogTimer.Start()
     End Sub
 
+    ''' <summary>
+    ''' An answer that notes the dialog's caption and closes it with Result.
+    ''' </summary>
+    Public Function Answer(ByVal Result As DialogResult, ByVal Captions As List(Of String)) As Action(Of Form)
+        Return Sub(Dialog)
+                   Captions.Add(Dialog.Text)
+                   Dialog.DialogResult = Result
+               End Sub
+    End Function
+
 End Module
