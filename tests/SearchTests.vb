@@ -28,6 +28,12 @@ Public Class SearchTests
             Assert.Equal("20", SelectedId(Browser))
             Browser.FindPrevToolStripMenuItem.PerformClick()
             Assert.Equal("3", SelectedId(Browser))
+
+            AnswerDialogs(Sub(Dialog) DirectCast(Dialog, EditSearchPatternForm).CloseFormButton.PerformClick())
+            Browser.FindToolStripMenuItem.PerformClick()
+            Assert.Equal("3", SelectedId(Browser))
+            Browser.FindNextToolStripMenuItem.PerformClick()
+            Assert.Equal("20", SelectedId(Browser))
         End Using
     End Sub
 
