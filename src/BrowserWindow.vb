@@ -444,7 +444,7 @@ Public Class BrowserWindow
                     Me.RequestXml.Navigate(New Uri(Me.SelectedCommand.RequestXmlLog.FullName))
                 Else
                     Me.RequestXml.Document.Body.InnerHtml = "<pre>" + _
-                        System.Net.WebUtility.HtmlEncode(Me.SelectedCommand.RequestXmlLog.OpenText().ReadToEnd()) + _
+                        System.Net.WebUtility.HtmlEncode(File.ReadAllText(Me.SelectedCommand.RequestXmlLog.FullName)) + _
                         "</pre>"
                 End If
 
@@ -457,7 +457,7 @@ Public Class BrowserWindow
                     Me.ResponseXml.Navigate(New Uri(Me.SelectedCommand.ResponseXmlLog.FullName))
                 Else
                     Me.ResponseXml.Document.Body.InnerHtml = "<pre>" + _
-                        System.Net.WebUtility.HtmlEncode(Me.SelectedCommand.ResponseXmlLog.OpenText().ReadToEnd()) + _
+                        System.Net.WebUtility.HtmlEncode(File.ReadAllText(Me.SelectedCommand.ResponseXmlLog.FullName)) + _
                         "</pre>"
                 End If
 
