@@ -633,9 +633,9 @@ Public Class BrowserWindow
     End Sub
 
     Private Sub ConversationList_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ConversationList.DoubleClick
-        If (Me.SelectedCommand IsNot Nothing) AndAlso (Me.SelectedCommand.RequestIsXml) Then
+        If (Me.SelectedCommand IsNot Nothing) AndAlso (Me.SelectedCommand.RequestAvailable) AndAlso (Me.SelectedCommand.RequestIsXml) Then
             ' The path is quoted so folders with spaces reach notepad as one argument. Only XML
-            ' request logs are opened.
+            ' request logs are opened, so an entry with no request opens nothing.
             Shell("notepad.exe """ + Me.SelectedCommand.RequestXmlLog.FullName + """")
         End If
     End Sub

@@ -42,11 +42,19 @@ Public Class BrowserWindowTests
         Process.Start("chmod", "+x """ + Notepad + """").WaitForExit()
         Environment.SetEnvironmentVariable("PATH", Path.GetDirectoryName(Notepad) + ":" + SearchPath)
 
+        WriteLog(Folder, "5-bob-Response.xml", "<Sync/>", T0.AddSeconds(200))
+
         Try
             Using Browser As BrowserWindow = OpenBrowser(Folder)
-                Browser.ConversationList.Items("20").Selected = True
-                GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance). _
+                Dim DoubleClick = Sub() GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance). _
                     Invoke(Browser.ConversationList, New Object() {EventArgs.Empty})
+                Browser.ConversationList.Items("20").Selected = True
+                DoubleClick()
+
+                ' An entry with no request opens nothing. Showing it throws first under Mono, whose
+                ' WebBrowser has no Document (README).
+                Record.Exception(Sub() Browser.ConversationList.Items("5").Selected = True)
+                DoubleClick()
             End Using
             For Wait As Integer = 1 To 100
                 If File.Exists(Opened) Then Exit For
