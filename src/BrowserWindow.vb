@@ -151,7 +151,7 @@ Public Class BrowserWindow
         head = CmdLst.SkipWhile(IsNotSelected)
         tail = CmdLst.TakeWhile(IsNotSelected)
 
-        SearchSpace = New List(Of ConversationCommand)((head.Skip(1)))
+        SearchSpace = New List(Of ConversationCommand)(head.Skip(1))
         SearchSpace.AddRange(tail)
 
         Return SearchSpace
@@ -275,10 +275,6 @@ Public Class BrowserWindow
     ''' </summary>
     Private Function FormatDurationForDisplay(ByVal Command As ConversationCommand) As String
         Dim duration As String
-        Dim durationLength As TimeSpan
-
-        durationLength = Command.Duration
-        duration = durationLength.ToString()
 
         If Not Command.RequestAvailable Then
             duration = "No Request"
@@ -478,10 +474,9 @@ Public Class BrowserWindow
         ' over Controls would change the collection being looped over.
         For Each ctrl As Control In Me.ConversationEntryDetails.Controls
             If (ctrl.Name <> "RequestTab") And (ctrl.Name <> "ResponseTab") Then
-                Dim f = ctrl
                 'Check to see if the log tab exists for this command
                 If Command.SupplementalLogs.Find( _
-                            Function(SupLog) SupLog.DisplayName = f.Name) Is Nothing Then
+                            Function(SupLog) SupLog.DisplayName = ctrl.Name) Is Nothing Then
                     'Tab was not found, schedule it to be removed
                     toBeRemoved.Add(ctrl.Name)
                 End If
