@@ -354,7 +354,7 @@ Public Class ConversationCommand
                         TextReader.Close()
                     Finally
                         If (TextReader IsNot Nothing) Then
-                            DirectCast(TextReader, IDisposable).Dispose()
+                            TextReader.Dispose()
                         End If
                     End Try
                 End If
@@ -404,7 +404,6 @@ Public Class ConversationCommand
     ''' Accepts either a request or a response log.
     ''' </summary>
     Public Sub New(ByVal XmlLog As FileInfo)
-        MyBase.New()
         Load(XmlLog)
     End Sub
 
